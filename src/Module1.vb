@@ -20,7 +20,7 @@ Friend Module Module1
 		If args.Length > 0 Then
 			' Only the first two characters, lowercased, choose the mode, so "/S" and "/s:1234"
 			' both start the saver.
-			sStartType = args(0).ToLower.Trim.Substring(0, 2)
+			sStartType = Left(args(0).ToLower.Trim, 2)
 
 			If sStartType = "" Then sStartType = "/c"
 
