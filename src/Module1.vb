@@ -21,24 +21,24 @@ Friend Module Module1
 			' Only the first two characters, lowercased, choose the mode, so "/S" and "/s:1234"
 			' both start the saver.
 			sStartType = Left(args(0).ToLower.Trim, 2)
+		End If
 
-			If sStartType = "" Then sStartType = "/c"
+		' No argument, like an empty one, opens the Information dialog.
+		If sStartType = "" Then sStartType = "/c"
 
-			If sStartType = "/c" Then
-				'display options/information
-				Dim objfrmcnfg As New frmcnfg
-				objfrmcnfg.ShowDialog()
-				Exit Sub
-			ElseIf sStartType = "/s" Then
-				'start full screen screensaver
-				bPrevInstance = PrevInstance()
-				' A second copy exits without showing a window.
-				If Not bPrevInstance Then
-					Dim objfrmscr As New frmscr()
-					objfrmscr.ShowDialog()
-				End If
+		If sStartType = "/c" Then
+			'display options/information
+			Dim objfrmcnfg As New frmcnfg
+			objfrmcnfg.ShowDialog()
+			Exit Sub
+		ElseIf sStartType = "/s" Then
+			'start full screen screensaver
+			bPrevInstance = PrevInstance()
+			' A second copy exits without showing a window.
+			If Not bPrevInstance Then
+				Dim objfrmscr As New frmscr()
+				objfrmscr.ShowDialog()
 			End If
-
 		End If
 
 	End Sub

@@ -1,10 +1,10 @@
 Public Class ModeTests
 
-	' An empty mode is routed to the Information dialog, as /c is.
-	<Theory, InlineData("/c"), InlineData("")>
+	' No mode (Nothing: no argument), or an empty one, is routed to the Information dialog, as /c is.
+	<Theory, InlineData("/c"), InlineData(""), InlineData(Nothing)>
 	Sub InformationDialogShowsCopyrightAndOkClosesIt(ByVal mode As String)
 		Dim title As String = Nothing, text As String = Nothing
-		Dim leftOpen = RunMain(Of frmcnfg)({mode},
+		Dim leftOpen = RunMain(Of frmcnfg)(If(mode Is Nothing, New String() {}, {mode}),
 			Sub(f)
 				title = f.Text
 				text = f.Label1.Text

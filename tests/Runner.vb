@@ -24,6 +24,8 @@ Friend Module Runner
 						If ticks = 20 Then leftOpen = True : shown.Close()
 					End If
 				End Sub
+			' Each run starts with no mode chosen, as a new process does.
+			GetType(Module1).GetField("sStartType", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, Nothing)
 			timer.Start()
 			Module1.Main(args)
 		End Using
