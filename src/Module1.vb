@@ -15,8 +15,6 @@ Friend Module Module1
 
 	<STAThread()> _
 	Sub Main(ByVal args() As String)
-		Dim bPrevInstance As Boolean = False
-
 		If args.Length > 0 Then
 			' Only the first two characters, lowercased, choose the mode, so "/S" and "/s:1234"
 			' both start the saver.
@@ -33,9 +31,8 @@ Friend Module Module1
 			Exit Sub
 		ElseIf sStartType = "/s" Then
 			'start full screen screensaver
-			bPrevInstance = PrevInstance()
 			' A second copy exits without showing a window.
-			If Not bPrevInstance Then
+			If Not PrevInstance() Then
 				Dim objfrmscr As New frmscr()
 				objfrmscr.ShowDialog()
 			End If

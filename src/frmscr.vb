@@ -17,10 +17,9 @@ Public Class frmscr
 
 	Private Sub frmscr_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		'disable windows screen saver
-		Dim bResult As Boolean
 		' This flags the screensaver as running while the form is up. Closing clears it with the
 		' same call, so the two calls must stay paired.
-		bResult = SystemParametersInfo(SPI_SCREENSAVERRUNNING, 1, Nothing, 0)
+		SystemParametersInfo(SPI_SCREENSAVERRUNNING, 1, Nothing, 0)
 		Cursor.Hide()
 	End Sub
 
@@ -43,8 +42,7 @@ Public Class frmscr
 	Private Sub frmscr_Closing(ByVal sender As Object, ByVal e As CancelEventArgs) Handles MyBase.Closing
 		'enable windows screen saver
 		Cursor.Show()
-		Dim bResult As Boolean
-		bResult = SystemParametersInfo(SPI_SCREENSAVERRUNNING, 0, Nothing, 0)
+		SystemParametersInfo(SPI_SCREENSAVERRUNNING, 0, Nothing, 0)
 	End Sub
 
 	Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
@@ -66,7 +64,7 @@ Public Class frmscr
 
 
 			Dim frontBitmapWidth As Integer, frontBitmapHeight As Integer
-			Dim g As Graphics, gChange As Graphics
+			Dim gChange As Graphics
 			Dim bezierBrushChange As PathGradientBrush
 			Dim bezierPointsChange() As PointF = New System.Drawing.PointF() {
 				New System.Drawing.PointF(0.0!, 0.0!),
