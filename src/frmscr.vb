@@ -68,15 +68,15 @@ Public Class frmscr
 			Dim bezierBrushChange As PathGradientBrush
 			Dim bezierPointsChange() As PointF = New System.Drawing.PointF() {
 				New System.Drawing.PointF(0.0!, 0.0!),
-				New System.Drawing.PointF(CType(Me.ClientRectangle.Width, Single), 0.0!),
-				New System.Drawing.PointF(CType(Me.ClientRectangle.Width, Single), CType(Me.ClientRectangle.Height, Single)),
-				New System.Drawing.PointF(0.0!, CType(Me.ClientRectangle.Height, Single))}
+				New System.Drawing.PointF(Me.ClientRectangle.Width, 0.0!),
+				New System.Drawing.PointF(Me.ClientRectangle.Width, Me.ClientRectangle.Height),
+				New System.Drawing.PointF(0.0!, Me.ClientRectangle.Height)}
 
 			bezierBrushChange = New PathGradientBrush(bezierPointsChange)
 			Dim bezierBrushChangerColors() As Color = New System.Drawing.Color() {gradientColors(0), gradientColors(1), gradientColors(2), gradientColors(3)}
 			bezierBrushChange.SurroundColors = bezierBrushChangerColors
 			bezierBrushChange.CenterColor = Color.FromArgb(255, 255, 255, 255)
-			bezierBrushChange.CenterPoint = New PointF(CType(ellipseStartingLocationX, Single), CType(ellipseStartingLocationY, Single))
+			bezierBrushChange.CenterPoint = New PointF(ellipseStartingLocationX, ellipseStartingLocationY)
 
 			'create half sized bitmap
 			frontBitmapWidth = CType((Me.ClientRectangle.Width / 2), Int32)
