@@ -55,7 +55,7 @@ Public Class frmscr
 		Static ellipseInc As Integer = 20
 		' One colour per corner of bezierPointsChange, in the same order. The loop below changes
 		' them every tick.
-		Static gradientColors() As Color = New System.Drawing.Color() {System.Drawing.Color.FromArgb(-65536), System.Drawing.Color.FromArgb(-16711936), System.Drawing.Color.FromArgb(-16776961), System.Drawing.Color.FromArgb(-256)}
+		Static gradientColors() As Color = New System.Drawing.Color() {System.Drawing.Color.Red, System.Drawing.Color.Lime, System.Drawing.Color.Blue, System.Drawing.Color.Yellow}
 
 		With Me.CreateGraphics()
 			.SmoothingMode = SmoothingMode.None
@@ -75,7 +75,7 @@ Public Class frmscr
 			bezierBrushChange = New PathGradientBrush(bezierPointsChange)
 			Dim bezierBrushChangerColors() As Color = New System.Drawing.Color() {gradientColors(0), gradientColors(1), gradientColors(2), gradientColors(3)}
 			bezierBrushChange.SurroundColors = bezierBrushChangerColors
-			bezierBrushChange.CenterColor = Color.FromArgb(255, 255, 255, 255)
+			bezierBrushChange.CenterColor = Color.White
 			bezierBrushChange.CenterPoint = New PointF(ellipseStartingLocationX, ellipseStartingLocationY)
 
 			'create half sized bitmap
