@@ -51,8 +51,8 @@ Public Class frmscr
 		' drifts from there.
 		Static ellipseStartingLocationX As Integer = CInt(Me.Width * Rnd())
 		Static ellipseStartingLocationY As Integer = CInt(Me.Height * Rnd())
-		Static lineInc As Integer = 20
-		Static ellipseInc As Integer = 20
+		Static ellipseIncX As Integer = 20
+		Static ellipseIncY As Integer = 20
 		' One colour per corner of bezierPointsChange, in the same order. The loop below changes
 		' them every tick.
 		Static gradientColors() As Color = New System.Drawing.Color() {System.Drawing.Color.Red, System.Drawing.Color.Lime, System.Drawing.Color.Blue, System.Drawing.Color.Yellow}
@@ -118,13 +118,13 @@ Public Class frmscr
 
 		' The centre moves 20 pixels per tick on each axis. It can pass an edge by one step before
 		' the direction reverses.
-		ellipseStartingLocationX += lineInc
-		ellipseStartingLocationY += ellipseInc
+		ellipseStartingLocationX += ellipseIncX
+		ellipseStartingLocationY += ellipseIncY
 		If ellipseStartingLocationX < 0 Or ellipseStartingLocationX > Me.Width Then
-			lineInc = -lineInc
+			ellipseIncX = -ellipseIncX
 		End If
 		If ellipseStartingLocationY < 0 Or ellipseStartingLocationY > Me.Height Then
-			ellipseInc = -ellipseInc
+			ellipseIncY = -ellipseIncY
 		End If
 	End Sub
 End Class

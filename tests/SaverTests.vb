@@ -45,8 +45,8 @@ Public Class SaverTests
 				CallHidden(f, "Timer1_Tick", f.Timer1, EventArgs.Empty)
 				width = f.Width
 				TickStatic("gradientColors").SetValue(f, colours)
-				TickStatic("lineInc").SetValue(f, 20)
-				TickStatic("ellipseInc").SetValue(f, 20)
+				TickStatic("ellipseIncX").SetValue(f, 20)
+				TickStatic("ellipseIncY").SetValue(f, 20)
 				TickStatic("ellipseStartingLocationX").SetValue(f, width)
 				TickStatic("ellipseStartingLocationY").SetValue(f, 100)
 				For i = 0 To 1
